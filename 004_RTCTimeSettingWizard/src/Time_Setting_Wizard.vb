@@ -6,7 +6,7 @@ Public Class Time_Setting_Wizard
             Dim year, i As Integer
 
             'populate cboYear
-            year = Date.Now.Year \ 100 * 100
+            year = (Date.Now.Year \ 100) * 100
             With cboYear
                 .Items.Clear()
                 For i = year To year + 99
