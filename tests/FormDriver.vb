@@ -40,6 +40,14 @@ Public Module FormDriver
     End Function
 
     ''' <summary>
+    ''' Clicks a control as the mouse does. Mono raises a check box's CheckStateChanged on a click,
+    ''' not when Checked is set in code.
+    ''' </summary>
+    Public Sub ClickOn(control As Control)
+        CallPrivate(control, "OnClick", EventArgs.Empty)
+    End Sub
+
+    ''' <summary>
     ''' Sets the command line that a program's My.Application hands its main form, as its starter does.
     ''' </summary>
     Public Sub SetCommandLine(form As Form, ParamArray args() As String)

@@ -294,10 +294,9 @@ Public Class PWMOUT_Wizard
             End If
 
             cboPwmDivClock.Text = cboClock.Text
-            ' "None" here and "None (PWMDIV1)" from LoadLists both map to divisor 1 in
-            ' CalculateGeneratedOutput.
+            ' cboPwmDiv is a drop-down list, so the text must be one of the items LoadLists added.
             If divisor = 1 Then
-                cboPwmDiv.Text = "None"
+                cboPwmDiv.Text = "None (PWMDIV1)"
             Else
                 cboPwmDiv.Text = "PWMDIV" & divisor
             End If
