@@ -36,6 +36,7 @@ Public Class CgramTests
         Using form = Open("PICAXE-08M2.xml")
             form.cboPins.SelectedItem = "C.4"
             form.cboAddress.SelectedIndex = 2
+            Assert.Equal("serout C.4, N2400, (10)", form.txtUseCgRam.Text)
             ClickSquare(form, 0, 0)
             ClickSquare(form, 7, 4)
             ClickSquare(form, 3, 2)

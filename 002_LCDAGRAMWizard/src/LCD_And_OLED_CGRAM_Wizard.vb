@@ -137,7 +137,7 @@ Public Class LCD_And_OLED_CGRAM_Wizard
         End Try
     End Sub
 
-    Private Sub cboPins_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboPins.TextChanged
+    Private Sub cboPins_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboPins.TextChanged, cboPins.SelectedIndexChanged
         Try
 
             CalculateResults()
@@ -146,7 +146,7 @@ Public Class LCD_And_OLED_CGRAM_Wizard
         End Try
     End Sub
 
-    Private Sub cboAddress_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboAddress.TextChanged
+    Private Sub cboAddress_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboAddress.TextChanged, cboAddress.SelectedIndexChanged
         Try
 
             CalculateResults()
