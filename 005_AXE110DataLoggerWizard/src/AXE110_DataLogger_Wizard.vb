@@ -127,7 +127,7 @@ Public Class AXE110_DataLogger_Wizard
         Return False            ' FALSE otherwise
     End Function
 
-    Private Sub cboMission_Hardware_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cboMission_Hardware_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboMission_Hardware.TextChanged, cboMission_Hardware.SelectedIndexChanged
         Updated()
     End Sub
 
@@ -307,15 +307,15 @@ Public Class AXE110_DataLogger_Wizard
         Return ok
     End Function
 
-    Private Sub cboTiming_Hours_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cboTiming_Hours_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboTiming_Hours.TextChanged, cboTiming_Hours.SelectedIndexChanged
         Updated()
     End Sub
 
-    Private Sub cboTiming_Mins_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cboTiming_Mins_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboTiming_Mins.TextChanged, cboTiming_Mins.SelectedIndexChanged
         Updated()
     End Sub
 
-    Private Sub cboTiming_Secs_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cboTiming_Secs_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboTiming_Secs.TextChanged, cboTiming_Secs.SelectedIndexChanged
         Updated()
     End Sub
 
@@ -344,11 +344,11 @@ Public Class AXE110_DataLogger_Wizard
         Updated()
     End Sub
 
-    Private Sub cboTiming_Month_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cboTiming_Month_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboTiming_Month.TextChanged, cboTiming_Month.SelectedIndexChanged
         Updated()
     End Sub
 
-    Private Sub cboTiming_Day_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cboTiming_Day_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboTiming_Day.TextChanged, cboTiming_Day.SelectedIndexChanged
         Updated()
     End Sub
 
@@ -392,7 +392,7 @@ Public Class AXE110_DataLogger_Wizard
         Return True
     End Function
 
-    Private Sub chkOutputs_UseSerialLcd_CheckStateChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkOutputs_UseSerialLcd_CheckStateChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkOutputs_UseSerialLcd.CheckStateChanged
         Updated()
     End Sub
 
