@@ -9,18 +9,15 @@ Imports System.Reflection
 Public Module FormDriver
 
     ''' <summary>
-    ''' Runs action and closes every message box it shows, returning their texts.
+    ''' Runs action and hands each modal form it shows, once, to answer, while that form waits.
     ''' </summary>
-    Public Function CloseMessageBoxes(action As Action) As List(Of String)
-        Dim texts As New List(Of String)
+    Public Sub Answer(action As Action, answer As Action(Of Form))
+        Dim answered As New HashSet(Of Form)
         Dim timer As New Timer With {.Interval = 50}
         AddHandler timer.Tick,
             Sub()
                 For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                    If f.GetType().Name = "MessageBoxForm" Then
-                        texts.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
-                        f.Close()
-                    End If
+                    If f.Modal AndAlso answered.Add(f) Then answer(f)
                 Next
             End Sub
         timer.Start()
@@ -29,6 +26,20 @@ Public Module FormDriver
         Finally
             timer.Dispose()
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' Runs action and closes every message box it shows, returning their texts.
+    ''' </summary>
+    Public Function CloseMessageBoxes(action As Action) As List(Of String)
+        Dim texts As New List(Of String)
+        Answer(action,
+            Sub(f)
+                If f.GetType().Name = "MessageBoxForm" Then
+                    texts.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
+                    f.Close()
+                End If
+            End Sub)
         Return texts
     End Function
 

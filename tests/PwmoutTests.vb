@@ -93,13 +93,14 @@ Public Class PwmoutTests
         Dim exe = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "PWMOUTWizard.exe")
         Dim chip = Path.Combine(CgramTests.ChipFolder, "PICAXE-08.xml")
         Using program = Process.Start(New ProcessStartInfo("mono", $"""{exe}"" ""{chip}""") With {.UseShellExecute = False})
-            Dim shown As Boolean = False
+            Dim message As String = ""
             For i = 1 To 100
-                shown = Xdotool("search --name ""Incorrect PICAXE Type""") <> ""
-                If shown Then Exit For
+                message = Xdotool("search --name ""Incorrect PICAXE Type""")
+                If message <> "" Then Exit For
                 Threading.Thread.Sleep(100)
             Next
-            Assert.True(shown)
+            Assert.NotEqual("", message)
+            Xdotool("windowfocus " & message)
             Xdotool("key Return")
             Assert.True(program.WaitForExit(10000))
         End Using

@@ -12,36 +12,36 @@ Public Class MainForm
         () As Integer
 
     Private Declare Function sec_ConnectService Lib "sec.dll" _
-        Alias "sec_ConnectService" (ByRef host As Object) As Boolean
+        Alias "sec_ConnectService" (<MarshalAs(UnmanagedType.Struct)> ByRef host As Object) As Boolean
 
     Private Declare Function sec_DisconnectService Lib "sec.dll" _
         Alias "sec_DisconnectService" () As Boolean
 
     Private Declare Function sec_GetConnectionsList Lib "sec.dll" _
-    Alias "sec_GetConnectionsList" (ByRef ids As Object) As Boolean
+    Alias "sec_GetConnectionsList" (<MarshalAs(UnmanagedType.Struct)> ByRef ids As Object) As Boolean
 
-    Private Declare Function sec_CreateConnection Lib "sec.dll" _
+    Friend Declare Function sec_CreateConnection Lib "sec.dll" _
     Alias "sec_CreateConnection" (ByVal connectionType As Integer, ByRef id As Integer) As Boolean
 
     Private Declare Function sec_DeleteAllConnections Lib "sec.dll" _
     Alias "sec_DeleteAllConnections" () As Boolean
 
-    Private Declare Function sec_DeleteConnection Lib "sec.dll" _
+    Friend Declare Function sec_DeleteConnection Lib "sec.dll" _
     Alias "sec_DeleteConnection" (ByVal id As Integer) As Boolean
 
-    Private Declare Function sec_AddConnectionService Lib "sec.dll" _
+    Friend Declare Function sec_AddConnectionService Lib "sec.dll" _
     Alias "sec_AddConnectionService" (ByVal id As Integer) As Boolean
 
-    Private Declare Function sec_UpdateConnectionStatus Lib "sec.dll" _
+    Friend Declare Function sec_UpdateConnectionStatus Lib "sec.dll" _
     Alias "sec_UpdateConnectionStatus" (ByVal id As Integer) As Boolean
 
-    Private Declare Function sec_SetParam Lib "sec.dll" _
-        Alias "sec_SetParam" (ByVal id As Integer, ByRef tag As Object, ByRef value As Object) As Boolean
+    Friend Declare Function sec_SetParam Lib "sec.dll" _
+        Alias "sec_SetParam" (ByVal id As Integer, <MarshalAs(UnmanagedType.Struct)> ByRef tag As Object, <MarshalAs(UnmanagedType.Struct)> ByRef value As Object) As Boolean
 
-    Private Declare Function sec_GetParam Lib "sec.dll" _
-        Alias "sec_GetParam" (ByVal id As Integer, ByRef tag As Object, ByRef value As Object) As Boolean
+    Friend Declare Function sec_GetParam Lib "sec.dll" _
+        Alias "sec_GetParam" (ByVal id As Integer, <MarshalAs(UnmanagedType.Struct)> ByRef tag As Object, <MarshalAs(UnmanagedType.Struct)> ByRef value As Object) As Boolean
 
-    Private Declare Function sec_ApplyConnection Lib "sec.dll" _
+    Friend Declare Function sec_ApplyConnection Lib "sec.dll" _
     Alias "sec_ApplyConnection" (ByVal id As Integer) As Boolean
 
     ''' <summary>
@@ -109,6 +109,15 @@ Public Class MainForm
         err = sec_GetLastError()
         log.Items.Add(funcName + " failed with error - " + CStr(err))
         ShowError = 0
+    End Function
+
+    ''' <summary>
+    ''' Logs a failed sec_ call through ShowError and hands its result on, so that the forms can
+    ''' chain their calls.
+    ''' </summary>
+    Public Function Succeeded(ByVal bRet As Boolean, ByVal funcName As String) As Boolean
+        If Not bRet Then ShowError(funcName)
+        Succeeded = bRet
     End Function
 
     Private Sub MainForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
