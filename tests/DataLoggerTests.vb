@@ -3,7 +3,7 @@ Imports AXE110_DataLogger_Wizard
 Public Class DataLoggerTests
 
     ''' <summary>
-    ''' Opens the wizard and ticks sensor 1, the first input change, after which the form is valid.
+    ''' Opens the wizard and ticks sensor 1 beside the two sensors ticked at start.
     ''' </summary>
     Private Shared Function Open() As AXE110_DataLogger_Wizard.AXE110_DataLogger_Wizard
         Dim form As New AXE110_DataLogger_Wizard.AXE110_DataLogger_Wizard()
@@ -84,13 +84,16 @@ Public Class DataLoggerTests
     End Sub
 
     <Fact>
-    Public Sub CopyCodeGivesTheProgram()
-        Using form = Open()
+    Public Sub CopyCodeGivesTheProgramForTheStartValues()
+        Using form As New AXE110_DataLogger_Wizard.AXE110_DataLogger_Wizard()
+            form.Show()
+            AssertButtons(form, True)
             form.txtMission_MissionName.Text = "Pond"
             Assert.Single(CloseMessageBoxes(Sub() form.btnCopyCode.PerformClick()))
             Dim copied = Clipboard.GetText()
             Assert.StartsWith("; AXE110 PICAXE - New Datalogger Mission Program", copied)
             Assert.Contains("eeprom 80, ( ""Pond"" )", copied)
+            Assert.Contains("; Sensor 1 - Not used", copied)
             Assert.EndsWith("; ***** End of Program *****" & vbCrLf & "; **************************" & vbCrLf & vbCrLf, copied)
         End Using
     End Sub

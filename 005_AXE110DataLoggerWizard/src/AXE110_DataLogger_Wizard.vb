@@ -23,6 +23,7 @@ Public Class AXE110_DataLogger_Wizard
         tabInputSensors_Init()
         tabOutputs_Init()
         tabAdvanced_init()
+        Updated()
     End Sub
 
     ''' <summary>
