@@ -175,6 +175,13 @@ Public Class DataLoggerTests
             Assert.Contains("        if hours <> data2 then read_rtc", rtc)
             Assert.Contains("bcd_decimal:", rtc)
 
+            ' Whole hours in the minutes and whole days in the hours leave one carry each.
+            form.cboTiming_Hours.SelectedItem = "50"
+            form.cboTiming_Mins.SelectedItem = "90"
+            Dim longRtc = Code(form)
+            Assert.Contains("        let data1 = data1 + 30" & vbCrLf, longRtc)
+            Assert.Contains("        let data2 = data2 + 3" & vbCrLf, longRtc)
+
             form.selTiming_UseDs1307AtSetTime.Checked = True
             form.cboTiming_Month.SelectedItem = "Mar"
             form.cboTiming_Day.SelectedItem = "15"
@@ -187,6 +194,9 @@ Public Class DataLoggerTests
                             "        if day   <> $15 then wait_for_time_match" & vbCrLf &
                             "        if hours <> $07 then wait_for_time_match" & vbCrLf &
                             "        if mins  <> $30 then wait_for_time_match", setTime)
+
+            form.chkAdvanced_GenerateAdvancedCode.Checked = True
+            Assert.Contains("        loop until month=$03 and day=$15 and hours=$07 and mins=$30", Code(form))
         End Using
     End Sub
 

@@ -748,6 +748,8 @@ Public Class AXE110_DataLogger_Wizard
             Gen("Add_Secs:")
             ' Adds the interval to the current time with one carry per field. For 23:59:50 plus 15
             ' s this gives 05 s, then 60 minutes becomes 00 with a carry, then 24 hours becomes 0.
+            ' Whole hours in the minutes and whole days in the hours are taken out here, so that
+            ' one carry is enough: 90 minutes adds 1 hour and 30 minutes, 50 hours adds 2 hours.
             Gen("let data0 = data0 + " & cboTiming_Secs.Text)
             If chkAdvanced_GenerateAdvancedCode.Checked Then
                 ' just check if we actually need to add a minute
@@ -764,7 +766,7 @@ Public Class AXE110_DataLogger_Wizard
             End If
             Gen("")
             Gen("Add_Mins:")
-            Gen("let data1 = data1 + " & cboTiming_Mins.Text)
+            Gen("let data1 = data1 + " & (Val(cboTiming_Mins.Text) Mod 60))
             If chkAdvanced_GenerateAdvancedCode.Checked Then
                 ' just check if we actually need to add an hour
                 Gen("if data1 >= 60 then")
@@ -781,7 +783,7 @@ Public Class AXE110_DataLogger_Wizard
 
             Gen("")
             Gen("Add_Hours:")
-            Gen("let data2 = data2 + " & cboTiming_Hours.Text)
+            Gen("let data2 = data2 + " & ((Val(cboTiming_Hours.Text) + Val(cboTiming_Mins.Text) \ 60) Mod 24))
             If chkAdvanced_GenerateAdvancedCode.Checked Then
                 Gen("if data2 >= 24 then")
                 Gen("  let data2 = data2 - 24")
@@ -867,7 +869,7 @@ Public Class AXE110_DataLogger_Wizard
                 ' 25 becomes $25.
                 If sMonth <> "All" Then oprAlarm &= "month=$" & sMonth & " and "
                 If sDay <> "All" Then oprAlarm &= "day=$" & sDay & " and "
-                oprAlarm &= "hour=$" & sHour & " and "
+                oprAlarm &= "hours=$" & sHour & " and "
                 oprAlarm &= "mins=$" & sMin
                 Gen(oprAlarm)
             Else
