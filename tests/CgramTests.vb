@@ -91,6 +91,16 @@ Public Class CgramTests
             Assert.False(form.cboPins.Enabled)
             Assert.Equal("", form.txtSetCgRam.Text)
         End Using
+
+        ' Started with no chip file at all, the grid and the address list are still set up.
+        Dim bare As New LCD_And_OLED_CGRAM_Wizard()
+        SetCommandLine(bare)
+        Using bare
+            Assert.Equal({"File not found"}, CloseMessageBoxes(Sub() bare.Show()))
+            Assert.Equal(41, bare.Controls.OfType(Of PictureBox)().Count())
+            Assert.Equal("8", bare.cboAddress.Text)
+            Assert.True(bare.optLCD.Checked)
+        End Using
     End Sub
 
     <Fact>

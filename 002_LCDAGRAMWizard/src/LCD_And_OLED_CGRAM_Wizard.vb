@@ -20,7 +20,8 @@ Public Class LCD_And_OLED_CGRAM_Wizard
         Dim args As ReadOnlyCollection(Of String) = My.Application.CommandLineArgs
 
         Try
-            LoadLists(args.Item(0))
+            ' With no argument the chip file is "", which LoadLists reports as not found.
+            LoadLists(If(args.Count > 0, args.Item(0), ""))
             SetCboAddress()
 
             Dim ud As Integer
