@@ -124,7 +124,7 @@ Public Class PwmoutTests
             form.txtDutyValue.Text = "200"
             form.btnCalculateGeneratedOutput.PerformClick()
             Assert.Equal("1250", form.txtGeneratedFrequency.Text)
-            Assert.Equal("51", form.txtGeneratedDuty.Text)
+            Assert.Equal("50", form.txtGeneratedDuty.Text)
 
             form.txtDutyValue.Text = "0"
             form.btnCalculateGeneratedOutput.PerformClick()

@@ -358,8 +358,8 @@ Public Class PWMOUT_Wizard
             Dim maxDutyValue As Integer = period * 4 + 3
             If duty > maxDutyValue Then duty = maxDutyValue
             Dim percentDuty As Double = (duty * 100) / (maxDutyValue)
-            txtGeneratedFrequency.Text = CInt(Math.Round(Hz + 0.5))
-            txtGeneratedDuty.Text = CInt(Math.Round(percentDuty + 0.5))
+            txtGeneratedFrequency.Text = CInt(Math.Round(Hz))
+            txtGeneratedDuty.Text = CInt(Math.Round(percentDuty))
         Catch
         End Try
     End Sub
