@@ -430,6 +430,7 @@ Public Class MainForm
         Dim result As New AddForm
 
         Me.DialogResult = result.ShowDialog
+        result.Dispose()
         If (Me.DialogResult = DialogResult.OK) Then
             RefreshTree()
         End If
@@ -451,6 +452,7 @@ Public Class MainForm
                 Dim result As New EditForm()
                 result.id = CInt(id)
                 Me.DialogResult = result.ShowDialog
+                result.Dispose()
                 If (Me.DialogResult = DialogResult.OK) Then
                     RefreshTree()
                 End If
@@ -552,17 +554,19 @@ Public Class MainForm
     End Sub
 
     ''' <summary>
-    ''' The Status read throws for an unknown service name. When it does, Dispose is skipped and the
-    ''' exception goes to the caller.
+    ''' The Status read throws for an unknown service name. The controller is disposed either way,
+    ''' and the exception goes to the caller.
     ''' </summary>
     Public Function GetServiceStatus(ByVal strServiceName As String) As _
     ServiceControllerStatus
         Dim scServiceController As ServiceController
         scServiceController = New ServiceController(strServiceName)
 
-        GetServiceStatus = scServiceController.Status
-
-        scServiceController.Dispose()
+        Try
+            GetServiceStatus = scServiceController.Status
+        Finally
+            scServiceController.Dispose()
+        End Try
     End Function
 
     Private Sub lnkInstallDriver_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkInstallDriver.LinkClicked
