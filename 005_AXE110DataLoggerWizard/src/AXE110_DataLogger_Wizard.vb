@@ -1421,9 +1421,8 @@ Public Class AXE110_DataLogger_Wizard
     ''' </summary>
     Private Sub GenIndent()
 
-        Dim s As String
         ' Add indentation
-        If chkAdvanced_UseTabForIndentation.Checked Or s = "b" Then
+        If chkAdvanced_UseTabForIndentation.Checked Then
             indent = indent & vbTab
         Else
             For n = 1 To INDENT_SPACES : indent = indent & " " : Next n
@@ -1433,8 +1432,7 @@ Public Class AXE110_DataLogger_Wizard
 
     Private Sub GenOutdent()
 
-        Dim s As String
-        If chkAdvanced_UseTabForIndentation.Checked Or s = "b" Then
+        If chkAdvanced_UseTabForIndentation.Checked Then
             indent = indent.Substring(0, indent.Length - 1)
         Else
             indent = indent.Substring(0, indent.Length - INDENT_SPACES)
